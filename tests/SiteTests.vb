@@ -43,4 +43,25 @@ Public Class SiteTests
         Post()
         Assert.Equal(rows, Texts("DataGrid2", "tr"))
     End Sub
+
+    <Fact>
+    Public Sub AddingEntriesFillsBothListsAndRebuildsTheTable()
+        Open("WebForm1.aspx")
+        For Each entry In {"a,b,,c", "Tom & Jerry, x < y", ""}
+            Post("txtSource", entry, "butAdd", "Add")
+        Next
+        Dim entries = {"a,b,,c", "Tom &amp; Jerry, x &lt; y", ""}
+        Assert.Equal(entries, Texts("ListBox1", "option"))
+        Assert.Equal(entries, Texts("DropDownList1", "option"))
+        Assert.Equal({"<td>a</td><td>b</td><td></td><td>c</td>", "<td>Tom &amp; Jerry</td><td> x &lt; y</td>", "<td></td>"}, Texts("Table1", "tr"))
+    End Sub
+
+    <Fact>
+    Public Sub TheLabelReportsTheSelectedItem()
+        Open("WebForm1.aspx")
+        Assert.Contains("<span id=""Label1"">No item is selected.</span>", html)
+        Post("txtSource", "Tom & Jerry", "butAdd", "Add")
+        Post("ListBox1", "Tom & Jerry", "txtSource", "x", "butAdd", "Add")
+        Assert.Contains("<span id=""Label1"">The selected item is: Tom &amp; Jerry</span>", html)
+    End Sub
 End Class
